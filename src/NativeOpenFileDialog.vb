@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 
 Public Class NativeOpenFileDialog
 
-    <DllImport("comdlg32.dll", CharSet:=CharSet.Unicode, SetLastError:=True)>
+    <DllImport("comdlg32.dll", CharSet:=CharSet.Unicode)>
     Private Shared Function GetOpenFileNameW(ByRef ofn As OPENFILENAME) As Boolean
     End Function
 

@@ -2,7 +2,7 @@ Imports System.Runtime.InteropServices
 
 Public Class NativeSaveFileDialog
 
-    <DllImport("comdlg32.dll", CharSet:=CharSet.Unicode, SetLastError:=True)>
+    <DllImport("comdlg32.dll", CharSet:=CharSet.Unicode)>
     Private Shared Function GetSaveFileNameW(ByRef ofn As OPENFILENAME) As Boolean
     End Function
 

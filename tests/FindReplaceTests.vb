@@ -1,22 +1,15 @@
 ' The Find/Replace window as Form1 opens it on its editor box.
 Public Class FindReplaceTests
-    Implements IDisposable
+    Inherits FormTest
 
-    Private ReadOnly form As New Form1
     Private ReadOnly editor As TextBox
     Private ReadOnly dialog As FindReplaceDialog
 
     Public Sub New()
-        form.Show()
         editor = Control(Of TextBox)(form, "txtEditor")
         editor.Text = "one two One two"
         Click(Control(Of Button)(form, "Button12"))
         dialog = form.OwnedForms.OfType(Of FindReplaceDialog).Single()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        dialog.Dispose()
-        form.Dispose()
     End Sub
 
     Private Function Use(find As String, button As String, Optional replace As String = "", Optional matchCase As Boolean = False, Optional down As Boolean = True) As List(Of String)

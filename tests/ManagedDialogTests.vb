@@ -2,17 +2,7 @@ Imports System.Reflection
 
 ' The Built-in Dialogs group on Mono's own dialogs, answered as their user would.
 Public Class ManagedDialogTests
-    Implements IDisposable
-
-    Private ReadOnly form As New Form1
-
-    Public Sub New()
-        form.Show()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        form.Dispose()
-    End Sub
+    Inherits FormTest
 
     Private Shared Iterator Function All(Of T As Control)(parent As Control) As IEnumerable(Of T)
         For Each child As Control In parent.Controls

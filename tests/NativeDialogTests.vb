@@ -1,17 +1,7 @@
 ' The COMDLG32.DLL group and IFileOpenDialog on the stand-ins in stubs/, whose user answers through
 ' the environment.
 Public Class NativeDialogTests
-    Implements IDisposable
-
-    Private ReadOnly form As New Form1
-
-    Public Sub New()
-        form.Show()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        form.Dispose()
-    End Sub
+    Inherits FormTest
 
     ' Clicks the button with the user's answer in the variable (Nothing: the user cancels) and
     ' returns what the message box says.

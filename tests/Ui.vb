@@ -33,3 +33,22 @@ Public Module Ui
     End Function
 
 End Module
+
+' A test on Form1 as the program creates and shows it.
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    Protected ReadOnly form As New Form1
+
+    Protected Sub New()
+        form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each owned In form.OwnedForms
+            owned.Dispose()
+        Next
+        form.Dispose()
+    End Sub
+
+End Class
