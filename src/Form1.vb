@@ -191,8 +191,7 @@ Public Class Form1
         Dim clsidFileOpenDialog As New Guid("DC1C5A9C-E88A-4DDE-A5A1-60F82A20AEF7")
 
         ' The shell file dialog is created from its CLSID through COM.
-        Dim dialogObj = Activator.CreateInstance(Type.GetTypeFromCLSID(clsidFileOpenDialog))
-        Dim dialog As IFileOpenDialog = CType(dialogObj, IFileOpenDialog)
+        Dim dialog = CType(Activator.CreateInstance(Type.GetTypeFromCLSID(clsidFileOpenDialog)), IFileOpenDialog)
 
         ' Show the dialog
         Dim hr As Integer = dialog.Show(ownerHandle)
